@@ -27,7 +27,7 @@ Public Declare Ansi Function CH341PtHandleIsCH341 Lib "USBRDXP.DLL" (ByVal iPort
 ''                           if is not ch341 series port, you should CloseHandel immediately.
 ''------------------------------------------------------------------------------
 
-Public Declare Ansi Function CH341PtNameIsCH341 Lib "USBRDXP.DLL" (ByRef iPortName As String) As Boolean
+Public Declare Ansi Function CH341PtNameIsCH341 Lib "USBRDXP.DLL" (ByVal iPortName As String) As Boolean
 ''------------------------------------------------------------------------------
 ''   description:              confirm port name is a CH341 device?
 ''
@@ -43,7 +43,7 @@ Public Const MAX_DEVICE_ID_SIZE As Short = 64
 ''' iNotifyRoutine is passed as a 32-bit Integer. stopmonitor_Click passes a null iDeviceID and 0
 ''' here, and treats True as monitoring stopped.
 ''' </summary>
-Public Declare Ansi Function CH341PtSetDevNotify Lib "USBRDXP.DLL" (ByRef iDeviceID As String, ByVal iNotifyRoutine As Integer) As Boolean
+Public Declare Ansi Function CH341PtSetDevNotify Lib "USBRDXP.DLL" (ByVal iDeviceID As String, ByVal iNotifyRoutine As Integer) As Boolean
 ''------------------------------------------------------------------------------
 ''   description:            set notify routine to response device notificaiton,
 ''                             if and only if notify routine be set successfully,

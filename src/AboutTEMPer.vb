@@ -1,0 +1,3 @@
+Public Class AboutTEMPer
+
+End Class
