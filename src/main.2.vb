@@ -36,6 +36,7 @@ Partial Public Class main
         Me.Button4 = New System.Windows.Forms.Button
         Me.GroupBox7 = New System.Windows.Forms.GroupBox
         Me.cb_COM = New System.Windows.Forms.ComboBox
+        Me.Button9 = New System.Windows.Forms.Button
         Me.Button5 = New System.Windows.Forms.Button
         Me.Button6 = New System.Windows.Forms.Button
         Me.GroupBox2 = New System.Windows.Forms.GroupBox
@@ -326,6 +327,7 @@ Partial Public Class main
         '
         'GroupBox7
         '
+        Me.GroupBox7.Controls.Add(Me.Button9)
         Me.GroupBox7.Controls.Add(Me.cb_COM)
         Me.GroupBox7.Location = New System.Drawing.Point(6, 419)
         Me.GroupBox7.Name = "GroupBox7"
@@ -342,6 +344,16 @@ Partial Public Class main
         Me.cb_COM.Size = New System.Drawing.Size(91, 20)
         Me.cb_COM.TabIndex = 19
         Me.cb_COM.Text = "com8"
+        '
+        'Button9
+        '
+        Me.Button9.Location = New System.Drawing.Point(106, 26)
+        Me.Button9.Name = "Button9"
+        Me.Button9.Size = New System.Drawing.Size(14, 22)
+        Me.Button9.TabIndex = 20
+        Me.Button9.Text = ".."
+        Me.ToolTip1.SetToolTip(Me.Button9, "CH341 port tool")
+        Me.Button9.UseVisualStyleBackColor = True
         '
         'Button5
         '

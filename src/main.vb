@@ -51,6 +51,7 @@ Partial Public Class main
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents TimerLog As System.Windows.Forms.Timer
     Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Button9 As System.Windows.Forms.Button
 
     Public supEEerr As Boolean
     Public THstrX As String
