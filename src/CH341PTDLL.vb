@@ -40,10 +40,17 @@ Public Const MAX_DEVICE_PATH_SIZE As Short = 128
 Public Const MAX_DEVICE_ID_SIZE As Short = 64
 
 ''' <summary>
-''' iNotifyRoutine is passed as a 32-bit Integer. stopmonitor_Click passes a null iDeviceID and 0
-''' here, and treats True as monitoring stopped.
+''' The routine the DLL calls on a plug event with the port number, negative for a removal.
+''' </summary>
+Public Delegate Sub CH341PtNotifyRoutine(ByVal iDevIndexAndEvent As Integer)
+
+''' <summary>
+''' beginmonitor_Click passes a null iDeviceID and the routine as a delegate, which must stay
+''' referenced while monitoring. stopmonitor_Click passes 0, no routine, to the Integer form, and
+''' treats True as monitoring stopped.
 ''' </summary>
 Public Declare Ansi Function CH341PtSetDevNotify Lib "USBRDXP.DLL" (ByVal iDeviceID As String, ByVal iNotifyRoutine As Integer) As Boolean
+Public Declare Ansi Function CH341PtSetDevNotify Lib "USBRDXP.DLL" (ByVal iDeviceID As String, ByVal iNotifyRoutine As CH341PtNotifyRoutine) As Boolean
 ''------------------------------------------------------------------------------
 ''   description:            set notify routine to response device notificaiton,
 ''                             if and only if notify routine be set successfully,

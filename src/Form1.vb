@@ -76,8 +76,12 @@ Partial Public Class Form1
 
 	Private Sub beginmonitor_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles beginmonitor.Click
 					
-		showinfo.Items.Add("开始监视CH341串口插拔")
-		showinfo.Items.Add("设置CH341串口监视失败")		
+		ch341notifyroutine = AddressOf CH341PT_NOTIFY_ROUTINE
+		If CH341PtSetDevNotify(VB.vbNullString, ch341notifyroutine) = True Then
+			showinfo.Items.Add("开始监视CH341串口插拔")
+		Else
+			showinfo.Items.Add("设置CH341串口监视失败")
+		End If
 		
 	End Sub
 

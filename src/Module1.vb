@@ -13,6 +13,8 @@ Module Module1
     Public Declare Function PostMessage Lib "user32" Alias "PostMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
 
     Public ch341sername As String
+    ' Kept here so that the routine handed to the DLL is not collected while monitoring.
+    Public ch341notifyroutine As CH341PtNotifyRoutine
 
     ''' <summary>
     ''' Posting rather than calling queues the event for the thread owning Form1.notify.
