@@ -92,9 +92,9 @@ Partial Public Class main
         reading_int = My.Settings.xReadInt
         numREADint.Value = reading_int
         numREADint.Value = My.Settings.xReadInt
-        ' The interval is in minutes converted to milliseconds, for example 5 becomes 300000. A
+        ' The interval is in seconds converted to milliseconds, for example 5 becomes 5000. A
         ' value of 0 is rejected by the timer.
-        Timer1.Interval = My.Settings.xReadInt * 1000 * 60
+        Timer1.Interval = My.Settings.xReadInt * 1000
         If My.Settings.runMode = True Then
             RB_auto.Checked = True
             RB_m.Checked = False
@@ -118,8 +118,8 @@ Partial Public Class main
         End If
 
         numEmail.Value = My.Settings.xEmailINT
-        ' The same minutes-to-milliseconds conversion applies here, for example 10 becomes 600000.
-        Timer_email.Interval = numEmail.Value * 60 * 1000
+        ' The same seconds-to-milliseconds conversion applies here, for example 10 becomes 10000.
+        Timer_email.Interval = numEmail.Value * 1000
         If RBemailSend.Checked = True Then
             Timer_email.Enabled = True
         End If
