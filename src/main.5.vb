@@ -193,7 +193,7 @@ Partial Public Class main
     Return Mesg
   End Function
 
-  Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
 
     Form1.Show()
 
@@ -415,9 +415,9 @@ Partial Public Class main
     End If
 
 
-    ' The header goes only into the file that is current when ListNo is 1; later hourly files
-    ' start without one.
-    If ListNo = 1 Then
+    ' The header goes only into the file that is current when ListNo is 0, the first tick; later
+    ' hourly files start without one.
+    If ListNo = 0 Then
       My.Computer.FileSystem.WriteAllText(filename, " TEMPerHUM data list " & vbCrLf, True)
       My.Computer.FileSystem.WriteAllText(filename, " ListNo Date  TIME  TEMP   HUM    DEW " & vbCrLf, True)
     End If
