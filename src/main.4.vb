@@ -107,8 +107,6 @@ Partial Public Class main
             Sclk(0)
             SDout(1)
             Sclk(1)
-            HiLowSCLK()
-
             tempRes = tempRes & SDin()
             HiLowSCLK()
 
@@ -129,7 +127,9 @@ Partial Public Class main
 
             tempRes = tempRes & SDin()
             HiLowSCLK()
+
             tempRes = tempRes & SDin()
+            HiLowSCLK()
 
             ' Data held high on the last clock leaves the second byte unacknowledged, which ends
             ' the transfer.
@@ -265,8 +265,6 @@ Partial Public Class main
         Sclk(0)
         SDout(1)
         Sclk(1)
-        HiLowSCLK()
-
         tempRes = tempRes & SDin()
         HiLowSCLK()
 
@@ -287,7 +285,9 @@ Partial Public Class main
 
         tempRes = tempRes & SDin()
         HiLowSCLK()
+
         tempRes = tempRes & SDin()
+        HiLowSCLK()
 
         SDout(1)
         Sclk(1)
