@@ -134,7 +134,10 @@ Partial Public Class main
 
         RB_stop.Checked = True
         subREADee()
-        Thread.Sleep(200)
+        ' thREADee runs on the thread pool; supEEerr holds its result once it clears its flag.
+        Do
+            Thread.Sleep(200)
+        Loop While PUBthreadWorkflagEE
         If supEEerr = True Then
             MsgBox("system is error , the data maybe is  wrong ")
         End If
