@@ -49,8 +49,8 @@ Public Delegate Sub CH341PtNotifyRoutine(ByVal iDevIndexAndEvent As Integer)
 ''' referenced while monitoring. stopmonitor_Click passes 0, no routine, to the Integer form, and
 ''' treats True as monitoring stopped.
 ''' </summary>
-Public Declare Ansi Function CH341PtSetDevNotify Lib "USBRDXP.DLL" (ByVal iDeviceID As String, ByVal iNotifyRoutine As Integer) As Boolean
-Public Declare Ansi Function CH341PtSetDevNotify Lib "USBRDXP.DLL" (ByVal iDeviceID As String, ByVal iNotifyRoutine As CH341PtNotifyRoutine) As Boolean
+Public Declare Ansi Function CH341PtSetDevNotify Lib "USBRDXP.DLL" (<Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal iDeviceID As String, ByVal iNotifyRoutine As Integer) As Boolean
+Public Declare Ansi Function CH341PtSetDevNotify Lib "USBRDXP.DLL" (<Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal iDeviceID As String, ByVal iNotifyRoutine As CH341PtNotifyRoutine) As Boolean
 ''------------------------------------------------------------------------------
 ''   description:            set notify routine to response device notificaiton,
 ''                             if and only if notify routine be set successfully,
