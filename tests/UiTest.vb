@@ -18,6 +18,9 @@ Public MustInherit Class UiTest
     Private ReadOnly started As New List(Of TEMPerHUM.main)
 
     Protected Sub New()
+        IO.Directory.CreateDirectory(TempDir)
+        ' The device's values for this test, apart from the file that stubs/run gives a user.
+        Environment.SetEnvironmentVariable("TEMPERHUM_DATA", IO.Path.Combine(TempDir, "device.txt"))
         Settings.calibration_temp = 0
         Settings.calibration_hum = 0
         Settings.Temp_UnitCF = "C"
@@ -26,7 +29,6 @@ Public MustInherit Class UiTest
         Settings.Save()
         SetDevice("SOT 6500", "SORH 1000")
         TEMPerHUM.main.ListNo = 0
-        IO.Directory.CreateDirectory(TempDir)
     End Sub
 
     ''' <summary>Writes the raw values the stand-in device reads at each measurement.</summary>
