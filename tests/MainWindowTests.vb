@@ -1,5 +1,3 @@
-Imports System.Drawing
-
 ''' <summary>The main window's jobs, one test each (shared/JOBS.md 1-15).</summary>
 Public Class MainWindowTests
     Inherits UiTest

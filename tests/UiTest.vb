@@ -55,7 +55,7 @@ Public MustInherit Class UiTest
         Loop
     End Sub
 
-    ''' <summary>Clicks Reading and waits for the temperature label to show the text.</summary>
+    ''' <summary>Sets the shortest read interval, clicks Reading, waits for the temperature.</summary>
     Protected Shared Sub ReadUntil(f As TEMPerHUM.main, temperature As String)
         f.numREADint.Value = 2
         If f.Button5.Enabled Then f.Button5.PerformClick()
