@@ -21,6 +21,7 @@
 #include <string.h>
 #include <sys/ioctl.h>
 #include <unistd.h>
+#include "port.h"
 
 static pthread_mutex_t lock = PTHREAD_MUTEX_INITIALIZER;
 static int port_fd = -1, master_fd = -1;
@@ -229,8 +230,8 @@ static int open_port(void)
 
 static int is_port(const char *path)
 {
-    const char *port = getenv("TEMPERHUM_PORT");
-    return port && *port && path && strcmp(path, port) == 0;
+    const char *port = emulated_port();
+    return port && path && strcmp(path, port) == 0;
 }
 
 #define OPEN_WRAPPER(name)                                                  \
