@@ -168,6 +168,7 @@ Partial Public Class main
         ' Val yields 0 for an empty or non-numeric box. The offset is added before the Fahrenheit
         ' step, so an offset of 1 becomes 1.8 in F.
         xTemp = CDec(xTemp) + Val(TB_temp.Text)
+        xTempC = Format(xTemp, "0.00")
 
 
         If My.Settings.Temp_UnitCF = "C" Then xTemp = xTemp
@@ -316,10 +317,10 @@ Partial Public Class main
 
         Dim TcompCalc As Decimal
 
-        TcompCalc = xTemp
+        TcompCalc = xTempC
 
-        ' Humidity is rh = c1 + c2*SO + c3*SO² plus (T - 25)*(t1 + t2*SO), with T taken from
-        ' xTemp, so the temperature half must run first. Example: SO = 1000 gives -4 + 40.5 - 2.8
+        ' Humidity is rh = c1 + c2*SO + c3*SO² plus (T - 25)*(t1 + t2*SO), with T in C taken from
+        ' xTempC, so the temperature half must run first. Example: SO = 1000 gives -4 + 40.5 - 2.8
         ' = 33.7, and at T = 35 it adds 10*0.09 = 0.9, for 34.6.
         rh_true = ((TcompCalc - 25) * (t1 + t2 * temp_rh)) + CDec((c3 * temp_rh * temp_rh) + (c2 * temp_rh) + c1)
 
@@ -645,16 +646,18 @@ Partial Public Class main
 
         Dim TcompDP, RHcompDP As Decimal
         RHcompDP = rh_true
-        TcompDP = xTemp
+        TcompDP = xTempC
 
 
-        ' Example: T = 25 and RH = 50 give tempD ≈ 1.0746 and a dew point near 13.9. At RH = 100
-        ' the log term is 0 and the dew point equals T. RH at or below 0 makes Log10 non-finite,
-        ' and the conversion to Decimal throws.
+        ' The formula works in C, from xTempC; in F the result is then given in F. Example: T = 25
+        ' and RH = 50 give tempD ≈ 1.0746 and a dew point near 13.9 C. At RH = 100 the log term is
+        ' 0 and the dew point equals T. RH at or below 0 makes Log10 non-finite, and the conversion
+        ' to Decimal throws.
         tempD = (0.66077 + (7.5 * TcompDP) / (237.3 + TcompDP) + (Math.Log10(RHcompDP) - 2))
 
         ' 8.16077 is 0.66077 + 7.5, so this solves the line above back for the temperature.
         DewPoint = ((tempD - 0.66077) * 237.3) / (8.16077 - tempD)
+        If My.Settings.Temp_UnitCF = "F" Then DewPoint = CDec((DewPoint * 9) / 5) + 32
 
 
     End Function

@@ -92,7 +92,7 @@ Partial Public Class main
     ''' </summary>
     Public Shared TEMPmax, TEMPmin, TEMPave As Decimal
     Public Shared HUMmax, HUMmin, HUMave As Decimal
-    Public Shared xTemp, rh_true As Decimal
+    Public Shared xTemp, xTempC, rh_true As Decimal
 
     ''' <summary>
     ''' InitializeComponent creates every WithEvents control. Until it returns, those fields are

@@ -28,20 +28,25 @@ Public Class RuleTests
         Assert.Equal("25.00 100.00", Measure(f, "SOT 6500", "SORH 3500"))
         Assert.Equal("25.00 0.10", Measure(f, "SOT 6500", "SORH 50"))
         ' Offsets: humidity's after the clamp, temperature's before the Fahrenheit conversion.
+        ' The compensation takes the temperature in C whichever unit is shown.
         f.TB_temp.Text = "1"
         f.TB_hum.Text = "-2"
+        Assert.Equal("16.00 47.28", Measure(f, "SOT 5500", "SORH 1500"))
         f.RB2.Checked = True
+        Assert.Equal("60.80 47.28", Measure(f, "SOT 5500", "SORH 1500"))
         Assert.Equal("78.80 98.00", Measure(f, "SOT 6500", "SORH 3500"))
     End Sub
 
     <Fact>
     Public Sub DewPoint_FollowsTemperatureAndHumidity()
         Dim f As New TEMPerHUM.main()
-        TEMPerHUM.main.xTemp = 25
+        TEMPerHUM.main.xTempC = 25
         TEMPerHUM.main.rh_true = 100
         Assert.Equal(25D, Math.Round(f.DewPoint(), 2))
         TEMPerHUM.main.rh_true = 50
         Assert.Equal(13.86D, Math.Round(f.DewPoint(), 2))
+        Settings.Temp_UnitCF = "F"
+        Assert.Equal(56.94D, Math.Round(f.DewPoint(), 2))
     End Sub
 
     <Fact>
