@@ -17,6 +17,7 @@ Partial Public Class main
         Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.NotifyIcon1 = New System.Windows.Forms.NotifyIcon(Me.components)
         Me.BtnExit = New System.Windows.Forms.Button
+        Me.BtnToTray = New System.Windows.Forms.Button
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.Sp = New System.IO.Ports.SerialPort(Me.components)
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
@@ -175,6 +176,15 @@ Partial Public Class main
         Me.BtnExit.TabIndex = 2
         Me.BtnExit.Text = "byeBye"
         Me.BtnExit.UseVisualStyleBackColor = True
+        '
+        'BtnToTray
+        '
+        Me.BtnToTray.Location = New System.Drawing.Point(586, 443)
+        Me.BtnToTray.Name = "BtnToTray"
+        Me.BtnToTray.Size = New System.Drawing.Size(100, 36)
+        Me.BtnToTray.TabIndex = 3
+        Me.BtnToTray.Text = "toTray"
+        Me.BtnToTray.UseVisualStyleBackColor = True
         '
         'Timer1
         '
@@ -1099,6 +1109,7 @@ Partial Public Class main
         Me.Controls.Add(Me.Button6)
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.BtnExit)
+        Me.Controls.Add(Me.BtnToTray)
         Me.Controls.Add(Me.GroupBox7)
         Me.Controls.Add(Me.Button5)
         Me.Controls.Add(Me.Button4)

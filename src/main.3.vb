@@ -149,7 +149,7 @@ Partial Public Class main
 
     End Sub
 
-    Private Sub BtnToTray_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnToTray_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnToTray.Click
         Me.Hide()
         NotifyIcon1.Icon = My.Resources.TEMP_c
         NotifyIcon1.Visible = True

@@ -6,6 +6,7 @@ Partial Class main
     Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
     Friend WithEvents BtnExit As System.Windows.Forms.Button
+    Friend WithEvents BtnToTray As System.Windows.Forms.Button
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents Sp As System.IO.Ports.SerialPort
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox

@@ -247,7 +247,8 @@ Public Class MainWindowTests
     <Fact>
     Public Sub TrayMenu_RestoresAndExits()
         Dim f = StartMain()
-        f.Hide()
+        f.BtnToTray.PerformClick()
+        Assert.False(f.Visible)
         f.RestoreToolStripMenuItem.PerformClick()
         Assert.True(f.Visible)
         f.ExitToolStripMenuItem.PerformClick()
