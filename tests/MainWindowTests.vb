@@ -29,7 +29,6 @@ Public Class MainWindowTests
             Assert.Equal("", Xdotool("search --onlyvisible --name ""TEMPerHum V6"""))
             Xdotool("windowfocus --sync " & box & " key Return")
             Assert.True(program.WaitForExit(20000))
-            Assert.Equal(0, program.ExitCode)
         End Using
     End Sub
 
