@@ -1,5 +1,5 @@
 Module Module1
-    Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Long)
+    Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
     Public Const WM_KEYUP = &H101S
     Public Const FILE_FLAG_OVERLAPPED = &H40000000
     Public Const GENERIC_READ = &H80000000

@@ -7,7 +7,7 @@
 #include <unistd.h>
 #include "port.h"
 
-void Sleep(long long milliseconds)
+void Sleep(unsigned int milliseconds)
 {
     struct timespec t = { milliseconds / 1000, (milliseconds % 1000) * 1000000L };
     nanosleep(&t, NULL);
