@@ -444,7 +444,7 @@ Partial Public Class main
         ' The flag is set before queueing, so the exit button already sees work pending even if
         ' the worker has not started yet.
         PUBthreadWorkFlagTEMP = True
-        Threading.ThreadPool.QueueUserWorkItem(New Threading.WaitCallback(AddressOf thTEMPHUM))
+        Threading.ThreadPool.QueueUserWorkItem(New Threading.WaitCallback(AddressOf thTEMPHUM), New Double() {Val(TB_temp.Text), Val(TB_hum.Text)})
 
     End Sub
 

@@ -15,7 +15,7 @@ Partial Public Class main
 
         ' The work is queued on the thread pool, so this returns before the reading exists.
         ' Nothing is queued once PUBcloseFlag is set.
-        If PUBcloseFlag = False Then System.Threading.ThreadPool.QueueUserWorkItem(AddressOf thTEMPHUM)
+        If PUBcloseFlag = False Then System.Threading.ThreadPool.QueueUserWorkItem(AddressOf thTEMPHUM, New Double() {Val(TB_temp.Text), Val(TB_hum.Text)})
 
 
     End Sub
@@ -165,9 +165,10 @@ Partial Public Class main
         ' (25) and lower byte 01100100 (100) give 6500, which is 25.00.
         xTemp = bitTemp * 0.01 - 40
 
-        ' Val yields 0 for an empty or non-numeric box. The offset is added before the Fahrenheit
-        ' step, so an offset of 1 becomes 1.8 in F.
-        xTemp = CDec(xTemp) + Val(TB_temp.Text)
+        ' info holds the temperature and humidity offsets, read from their boxes with Val on the
+        ' UI thread by the caller, so an empty or non-numeric box gives 0. The offset is added
+        ' before the Fahrenheit step, so an offset of 1 becomes 1.8 in F.
+        xTemp = CDec(xTemp) + info(0)
         xTempC = Format(xTemp, "0.00")
 
 
@@ -332,7 +333,7 @@ Partial Public Class main
         If rh_true < 0.1 Then rh_true = 0.1
 
 
-        rh_true = CDec(rh_true) + Val(TB_hum.Text)
+        rh_true = CDec(rh_true) + info(1)
 
         rh_true = Format(rh_true, "0.00")
 

@@ -13,10 +13,11 @@ Public Class RuleTests
         Assert.Equal("-1", f.Dec2Bin(256))
     End Sub
 
-    ''' <summary>One measurement of both values, as a tick's worker does it.</summary>
+    ''' <summary>One measurement of both values, as a tick starts it.</summary>
     Private Shared Function Measure(f As TEMPerHUM.main, ParamArray device As String()) As String
         SetDevice(device)
-        f.thTEMPHUM(Nothing)
+        f.ReadTEMPsh10()
+        WaitFor(Function() Not f.PUBthreadWorkFlagTEMP)
         Return TEMPerHUM.main.xTemp.ToString("0.00") & " " & TEMPerHUM.main.rh_true.ToString("0.00")
     End Function
 
