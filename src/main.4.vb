@@ -220,9 +220,9 @@ Partial Public Class main
         Sclk(1)
         Sclk(0)
 
-        ' i2 is not reset after the temperature wait, so this wait only gets the polls left over.
-        ' Unlike the temperature read, the bits below are clocked in whether or not the sensor
-        ' acked.
+        ' The humidity wait gets its own 8888 polls. Unlike the temperature read, the bits below
+        ' are clocked in whether or not the sensor acked.
+        i2 = 0
         Do While SDin() = 1 And i2 < 8888
             System.Threading.Thread.Sleep(500)
             i2 += 1
@@ -232,7 +232,7 @@ Partial Public Class main
 
 
         Else
-            PUBackFlagT = False
+            PUBackFlagH = False
         End If
 
         SDout(1)
