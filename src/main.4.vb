@@ -326,14 +326,14 @@ Partial Public Class main
         rh_true = ((TcompCalc - 25) * (t1 + t2 * temp_rh)) + CDec((c3 * temp_rh * temp_rh) + (c2 * temp_rh) + c1)
 
 
-        ' The clamp comes before the offset, so an offset can move the result outside 0.1..100.
-        ' The 0.1 floor keeps Log10 in DewPoint finite only while the offset does not push the
-        ' value to zero or below.
+        ' The clamp comes before the offset, so an offset can move the result above 100. The 0.1
+        ' floor is applied again after the offset, which keeps Log10 in DewPoint finite.
         If rh_true > 100 Then rh_true = 100
         If rh_true < 0.1 Then rh_true = 0.1
 
 
         rh_true = CDec(rh_true) + info(1)
+        If rh_true < 0.1 Then rh_true = 0.1
 
         rh_true = Format(rh_true, "0.00")
 
@@ -636,6 +636,7 @@ Partial Public Class main
         If rh_true < 0.1 Then rh_true = 0.1
 
         rh_true = CDec(rh_true) + Val(TB_hum.Text)
+        If rh_true < 0.1 Then rh_true = 0.1
 
         PUBthreadWorkFlagHUM = False
 
