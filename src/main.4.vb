@@ -479,6 +479,7 @@ Partial Public Class main
         xTemp = bitTemp * 0.01 - 40
 
         xTemp = CDec(xTemp) + Val(TB_temp.Text)
+        xTempC = xTemp
 
         If My.Settings.Temp_UnitCF = "C" Then xTemp = xTemp
 
@@ -625,9 +626,9 @@ Partial Public Class main
 
         Dim TcompCalc As Decimal
 
-        ' This uses whatever xTemp holds from the last temperature read. thHUM does not round
-        ' rh_true.
-        TcompCalc = xTemp
+        ' This uses whatever xTempC holds from the last temperature read, in C whichever unit is
+        ' shown. thHUM does not round rh_true.
+        TcompCalc = xTempC
 
         rh_true = ((TcompCalc - 25) * (t1 + t2 * temp_rh)) + CDec((c3 * temp_rh * temp_rh) + (c2 * temp_rh) + c1)
 
