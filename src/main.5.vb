@@ -576,12 +576,13 @@ Partial Public Class main
       ' Only the last 14 of the 16 characters are used.
       temppp = Microsoft.VisualBasic.Right(reading, 14)
 
-      ' Temperature takes the first 6 of those 14 as the high part; humidity takes the first 4.
+      ' Temperature takes the first 6 of those 14 as the high part; humidity, 12 bits, takes the
+      ' 4 just before the low 8.
       If TEMPerHu_Flag = "T" Then
         FarStr = Microsoft.VisualBasic.Left(temppp, 6)
       End If
       If TEMPerHu_Flag = "H" Then
-        FarStr = Microsoft.VisualBasic.Left(temppp, 4)
+        FarStr = Microsoft.VisualBasic.Mid(temppp, 3, 4)
       End If
 
       farStr_str = Microsoft.VisualBasic.Right(temppp, 8)
@@ -599,14 +600,14 @@ Partial Public Class main
 
       '''''''''''''''''结束数据计算
       Timer_sensor_Flag = 0
-      ' After a temperature result, the next command cycle uses the humidity pattern.
+      ' After a temperature result, the next command cycle uses the humidity pattern, and after
+      ' a humidity result the temperature pattern again.
       If TEMPerHu_Flag = "T" Then
         NowTEMP = xNowT
         TEMPerHu_Flag = "H"
-      End If
-
-      If TEMPerHu_Flag = "H" Then
-        NowHu = NowTEMP
+      ElseIf TEMPerHu_Flag = "H" Then
+        NowHu = xNowT
+        TEMPerHu_Flag = "T"
       End If
 
     End If  ''接收数据段结束'
