@@ -41,6 +41,9 @@ Partial Public Class main
             ' than device paths.
             cb_COM.Items.Add(keyComSerial.GetValue(str(i)))
         Next
+        keyComSerial.Close()
+        keyComDevice.Close()
+        keyCom.Close()
     End Sub
 
     ''主窗体加载

@@ -26,7 +26,7 @@ Partial Public Class main
       End
     End If
     If Dir(MyDir, FileAttribute.Normal) = "" Then
-      FileOpen(1, "TESTFILE", OpenMode.Output)
+      FileOpen(1, MyDir, OpenMode.Output)
       WriteLine(1, "welvovex ")
       WriteLine(1, "5")
     End If
@@ -240,10 +240,11 @@ Partial Public Class main
 
   Private Sub Draw()
     Dim g As Graphics = Me.CreateGraphics
-    g.DrawLine(New Pen(Color.Blue), 10, 10, 100, 100)
-    g.DrawLine(New Pen(Color.Red), 30, 30, 30, 30)
-    g.DrawLine(New Pen(Color.Red), 3, 3, 3, 3)
-    g.DrawEllipse(New Pen(Color.Red), 30, 30, 30, 30)  '画圆
+    g.DrawLine(Pens.Blue, 10, 10, 100, 100)
+    g.DrawLine(Pens.Red, 30, 30, 30, 30)
+    g.DrawLine(Pens.Red, 3, 3, 3, 3)
+    g.DrawEllipse(Pens.Red, 30, 30, 30, 30)  '画圆
+    g.Dispose()
   End Sub
 
 
@@ -717,6 +718,8 @@ Partial Public Class main
     Catch ex As Exception
       Totalsend_err = Totalsend_err + 1
     End Try
+    MyMessage.Dispose()
+    client.Dispose()
   End Sub
 
 
