@@ -521,8 +521,8 @@ Partial Public Class main
     End If
 
     Timer_sensor_Flag = Timer_sensor_Flag + 1
-    ' Sixteen bits are read as digit characters, eight and eight, with one bit between the groups
-    ' read into SDP and dropped.
+    ' Sixteen bits are read as digit characters, eight and eight, with the data line held low for
+    ' one clock between the groups to acknowledge the first, so the sensor sends the second.
     If Timer_sensor_Flag = 3 Then  ''接收数据段
       reading = SDin()
       HiLowSCLK()
@@ -543,7 +543,7 @@ Partial Public Class main
       reading = reading & SDin()
       HiLowSCLK()
 
-      SDP = SDin()
+      SDout(0)
       HiLowSCLK()
 
       reading = reading & SDin()
