@@ -424,7 +424,6 @@ Partial Public Class main
 
             SDout(1)
             Sclk(1)
-            HiLowSCLK()
 
             tempRes = tempRes & SDin()
             HiLowSCLK()
@@ -448,7 +447,7 @@ Partial Public Class main
             HiLowSCLK()
 
             tempRes = tempRes & SDin()
-
+            HiLowSCLK()
 
             SDout(1)
             Sclk(1)
@@ -575,7 +574,6 @@ Partial Public Class main
         Sclk(0)
         SDout(1)
         Sclk(1)
-        HiLowSCLK()
 
         tempRes = tempRes & SDin()
         HiLowSCLK()
@@ -598,6 +596,7 @@ Partial Public Class main
         tempRes = tempRes & SDin()
         HiLowSCLK()
         tempRes = tempRes & SDin()
+        HiLowSCLK()
 
         SDout(1)
         Sclk(1)
