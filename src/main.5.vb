@@ -447,7 +447,7 @@ Partial Public Class main
     Dim FarStr As String, NearStr, FN As Double, farStr_str As String
     Dim xNowT As Double
     If Timer_sensor_Flag = 0 Then  ' flag = 0 发送命令部分
-      Sp.Open()
+      If Sp.IsOpen = False Then Sp.Open()
       TransStart()
 
       ' Temperature command: bits 0,0,0,0,0,0,1,1, one per HiLowSCLK.
