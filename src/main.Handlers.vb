@@ -193,7 +193,7 @@ Partial Public Class main
     Return Mesg
   End Function
 
-  Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
+  Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
 
     Form1.Show()
 

@@ -47,7 +47,7 @@ Partial Public Class main
     End Sub
 
     ''主窗体加载
-    Public Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Public Sub main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         TB_temp.Text = My.Settings.calibration_temp
         TB_hum.Text = My.Settings.calibration_hum
         TBuserTitle.Text = My.Settings.SetUserTitle
