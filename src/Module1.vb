@@ -28,26 +28,26 @@ Module Module1
     ''' ignored.
     ''' </summary>
     Public Sub CH341SerNotifyFunc(ByVal iDevIndexAndEvent As Integer)
-        Dim myportname0wnname, myportname As String
+        Dim myportownname, myportname As String
         If iDevIndexAndEvent > 0 Then
             ' Str(5) gives " 5", so Trim is needed to build "COM5".
-            myportname0wnname = "COM" & Trim(Str(iDevIndexAndEvent))
+            myportownname = "COM" & Trim(Str(iDevIndexAndEvent))
             ' The "\\.\" prefix lets ports numbered 10 and up open by name.
-            myportname = "\\.\" & myportname0wnname
+            myportname = "\\.\" & myportownname
             If (CH341PtNameIsCH341(myportname)) Then
-                ch341sername = myportname0wnname
+                ch341sername = myportownname
                 Form1.showinfo.Items.Add("CH341串口 " & ch341sername & "已插入")
             Else
-                Form1.showinfo.Items.Add("串口 " & myportname0wnname & "已插入")
+                Form1.showinfo.Items.Add("串口 " & myportownname & "已插入")
             End If
         ElseIf iDevIndexAndEvent < 0 Then
-            myportname0wnname = "COM" & Trim(Str(0 - iDevIndexAndEvent))
+            myportownname = "COM" & Trim(Str(0 - iDevIndexAndEvent))
             ' Only the last inserted CH341 port is remembered.
-            If (ch341sername = myportname0wnname) Then
-                Form1.showinfo.Items.Add("CH341串口 " & myportname0wnname & "已拔出")
+            If (ch341sername = myportownname) Then
+                Form1.showinfo.Items.Add("CH341串口 " & myportownname & "已拔出")
                 ch341sername = ""
             Else
-                Form1.showinfo.Items.Add("串口 " & myportname0wnname & "已拔出")
+                Form1.showinfo.Items.Add("串口 " & myportownname & "已拔出")
             End If
         End If
     End Sub

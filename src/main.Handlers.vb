@@ -700,7 +700,7 @@ Partial Public Class main
   ''' <summary>
   ''' A failure raises Totalsend_err and is never rethrown, so the user sees nothing at send time.
   ''' </summary>
-  Private Sub sendEmial(Mhost As String, Mname As String, Mpassword As String, Mreceive As String, Msubject As String, Mbody As String)
+  Private Sub sendEmail(Mhost As String, Mname As String, Mpassword As String, Mreceive As String, Msubject As String, Mbody As String)
     Dim client As New System.Net.Mail.SmtpClient()
 
     client.Host = Mhost                    ''SMTP服务器地址
@@ -757,7 +757,7 @@ Partial Public Class main
     AllT_H = TBprefix.Text & ":" & TEMP_HUM
     Body_s = sub_s_S & "," & Date.Now & ": " & TEMP_HUM
     ' Send blocks the UI thread until the server answers or fails; failures are only counted.
-    sendEmial(TBhost.Text, TBname.Text, TBpassword.Text, TBreceiveEmail.Text, AllT_H, Body_s)
+    sendEmail(TBhost.Text, TBname.Text, TBpassword.Text, TBreceiveEmail.Text, AllT_H, Body_s)
     Lab_sendemailsubject.Text = "send email subject:" & AllT_H
     Lab_sendEmailbody.Text = "send email body:" & Body_s
 
