@@ -156,9 +156,9 @@ Partial Public Class main
 
         Dim LoByte, moByte, bitTemp As Double
 
-        LoByte = Bin2Dec(moTemp)
-        moByte = Bin2Dec(LoTemp)
-        bitTemp = LoByte * 256 + moByte
+        moByte = Bin2Dec(moTemp)
+        LoByte = Bin2Dec(LoTemp)
+        bitTemp = moByte * 256 + LoByte
 
 
         ' The raw count is in hundredths of a degree, offset by 40. Example: upper bits 011001
@@ -307,9 +307,9 @@ Partial Public Class main
         moTemp = Microsoft.VisualBasic.Left(allRes, 4)
         LoTemp = Microsoft.VisualBasic.Right(allRes, 8)
 
-        LoByte = Bin2Dec(moTemp)
-        moByte = Bin2Dec(LoTemp)
-        bitTemp = LoByte * 256 + moByte
+        moByte = Bin2Dec(moTemp)
+        LoByte = Bin2Dec(LoTemp)
+        bitTemp = moByte * 256 + LoByte
 
 
         Dim temp_rh As Integer
@@ -346,7 +346,7 @@ Partial Public Class main
 
         Dim tempRes As String
 
-        Dim teMsbTemp As String = ""
+        Dim MsbTemp As String = ""
         Dim LsbTemp As String = ""
         Dim allRes As String = ""
         Dim tempIIC As String = ""
@@ -462,17 +462,17 @@ Partial Public Class main
 
         allRes = Microsoft.VisualBasic.Right(tempRes, 14)
 
-        teMsbTemp = Microsoft.VisualBasic.Left(allRes, 6)
+        MsbTemp = Microsoft.VisualBasic.Left(allRes, 6)
 
         LsbTemp = Microsoft.VisualBasic.Right(allRes, 8)
 
-        Label5.Text = tempRes & ": " & teMsbTemp & " " & LsbTemp
+        Label5.Text = tempRes & ": " & MsbTemp & " " & LsbTemp
 
         Dim LoByte, moByte, bitTemp As Double
 
-        LoByte = Bin2Dec(teMsbTemp)
-        moByte = Bin2Dec(LsbTemp)
-        bitTemp = LoByte * 256 + moByte
+        moByte = Bin2Dec(MsbTemp)
+        LoByte = Bin2Dec(LsbTemp)
+        bitTemp = moByte * 256 + LoByte
 
 
         xTemp = bitTemp * 0.01 - 40
@@ -613,10 +613,10 @@ Partial Public Class main
         moTemp = Microsoft.VisualBasic.Left(allRes, 4)
         LoTemp = Microsoft.VisualBasic.Right(allRes, 8)
 
-        LoByte = Bin2Dec(moTemp)
-        moByte = Bin2Dec(LoTemp)
+        moByte = Bin2Dec(moTemp)
+        LoByte = Bin2Dec(LoTemp)
         Dim bitTemp As Double
-        bitTemp = LoByte * 256 + moByte
+        bitTemp = moByte * 256 + LoByte
 
 
         Dim temp_rh As Integer
