@@ -444,7 +444,7 @@ Partial Public Class main
   Private Sub Timer_Sensor_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
     Dim reading As String
     Dim SDP As Byte
-    Dim FarStr As String, NearStr, FN As Double, farStr_str As String
+    Dim highBits As String, highPart, lowPart As Double, lowBits As String
     Dim xNowT As Double
     If Timer_sensor_Flag = 0 Then  ' flag = 0 发送命令部分
       If Sp.IsOpen = False Then Sp.Open()
@@ -569,31 +569,31 @@ Partial Public Class main
 
       '''''''''''''计算数据段'
       xNowT = 0
-      farStr_str = ""
-      Dim temppp As String
-      temppp = ""
+      lowBits = ""
+      Dim lastBits As String
+      lastBits = ""
 
 
       ' Only the last 14 of the 16 characters are used.
-      temppp = Microsoft.VisualBasic.Right(reading, 14)
+      lastBits = Microsoft.VisualBasic.Right(reading, 14)
 
       ' Temperature takes the first 6 of those 14 as the high part; humidity, 12 bits, takes the
       ' 4 just before the low 8.
       If TEMPerHu_Flag = "T" Then
-        FarStr = Microsoft.VisualBasic.Left(temppp, 6)
+        highBits = Microsoft.VisualBasic.Left(lastBits, 6)
       End If
       If TEMPerHu_Flag = "H" Then
-        FarStr = Microsoft.VisualBasic.Mid(temppp, 3, 4)
+        highBits = Microsoft.VisualBasic.Mid(lastBits, 3, 4)
       End If
 
-      farStr_str = Microsoft.VisualBasic.Right(temppp, 8)
-      NearStr = Bin2Dec(FarStr)
+      lowBits = Microsoft.VisualBasic.Right(lastBits, 8)
+      highPart = Bin2Dec(highBits)
 
-      FN = Bin2Dec(farStr_str)
+      lowPart = Bin2Dec(lowBits)
 
       ' The high part counts in units of 256 over the low eight bits: high 3 and low 16 give
       ' 3*256+16 = 784.
-      xNowT = (NearStr * 256) + FN
+      xNowT = (highPart * 256) + lowPart
 
       SDout(0)      ' 恢复状态
 
