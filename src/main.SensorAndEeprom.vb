@@ -28,7 +28,6 @@ Partial Public Class main
         Dim moTemp As String = ""
         Dim LoTemp As String = ""
         Dim allRes As String = ""
-        Dim tempIIC As String = ""
 
         System.Threading.Thread.Sleep(10)
 
@@ -168,13 +167,11 @@ Partial Public Class main
         ' info holds the temperature and humidity offsets, read from their boxes with Val on the
         ' UI thread by the caller, so an empty or non-numeric box gives 0. The offset is added
         ' before the Fahrenheit step, so an offset of 1 becomes 1.8 in F.
-        xTemp = CDec(xTemp) + info(0)
+        xTemp = xTemp + info(0)
         xTempC = Format(xTemp, "0.00")
 
 
-        If My.Settings.Temp_UnitCF = "C" Then xTemp = xTemp
-
-        If My.Settings.Temp_UnitCF = "F" Then xTemp = CDec((xTemp * 9) / 5) + 32
+        If My.Settings.Temp_UnitCF = "F" Then xTemp = (xTemp * 9) / 5 + 32
 
         ' Format returns a string that converts back, leaving xTemp rounded to two decimals.
         ' thTEMP does not do this rounding.
@@ -316,14 +313,10 @@ Partial Public Class main
         temp_rh = bitTemp
 
 
-        Dim TcompCalc As Decimal
-
-        TcompCalc = xTempC
-
         ' Humidity is rh = c1 + c2*SO + c3*SO² plus (T - 25)*(t1 + t2*SO), with T in C taken from
         ' xTempC, so the temperature half must run first. Example: SO = 1000 gives -4 + 40.5 - 2.8
         ' = 33.7, and at T = 35 it adds 10*0.09 = 0.9, for 34.6.
-        rh_true = ((TcompCalc - 25) * (t1 + t2 * temp_rh)) + CDec((c3 * temp_rh * temp_rh) + (c2 * temp_rh) + c1)
+        rh_true = ((xTempC - 25) * (t1 + t2 * temp_rh)) + CDec((c3 * temp_rh * temp_rh) + (c2 * temp_rh) + c1)
 
 
         ' The clamp comes before the offset, so an offset can move the result above 100. The 0.1
@@ -332,7 +325,7 @@ Partial Public Class main
         If rh_true < 0.1 Then rh_true = 0.1
 
 
-        rh_true = CDec(rh_true) + info(1)
+        rh_true = rh_true + info(1)
         If rh_true < 0.1 Then rh_true = 0.1
 
         rh_true = Format(rh_true, "0.00")
@@ -349,7 +342,6 @@ Partial Public Class main
         Dim MsbTemp As String = ""
         Dim LsbTemp As String = ""
         Dim allRes As String = ""
-        Dim tempIIC As String = ""
 
         System.Threading.Thread.Sleep(10)
 
@@ -477,15 +469,11 @@ Partial Public Class main
 
         xTemp = bitTemp * 0.01 - 40
 
-        xTemp = CDec(xTemp) + Val(TB_temp.Text)
+        xTemp = xTemp + Val(TB_temp.Text)
         xTempC = xTemp
 
-        If My.Settings.Temp_UnitCF = "C" Then xTemp = xTemp
+        If My.Settings.Temp_UnitCF = "F" Then xTemp = (xTemp * 9) / 5 + 32
 
-        If My.Settings.Temp_UnitCF = "F" Then xTemp = CDec((xTemp * 9) / 5) + 32
-
-
-        xTemp = xTemp
 
         PUBthreadWorkFlagTEMP = False
     End Sub
@@ -623,19 +611,15 @@ Partial Public Class main
         temp_rh = bitTemp
 
 
-        Dim TcompCalc As Decimal
-
         ' This uses whatever xTempC holds from the last temperature read, in C whichever unit is
         ' shown. thHUM does not round rh_true.
-        TcompCalc = xTempC
-
-        rh_true = ((TcompCalc - 25) * (t1 + t2 * temp_rh)) + CDec((c3 * temp_rh * temp_rh) + (c2 * temp_rh) + c1)
+        rh_true = ((xTempC - 25) * (t1 + t2 * temp_rh)) + CDec((c3 * temp_rh * temp_rh) + (c2 * temp_rh) + c1)
 
 
         If rh_true > 100 Then rh_true = 100
         If rh_true < 0.1 Then rh_true = 0.1
 
-        rh_true = CDec(rh_true) + Val(TB_hum.Text)
+        rh_true = rh_true + Val(TB_hum.Text)
         If rh_true < 0.1 Then rh_true = 0.1
 
         PUBthreadWorkFlagHUM = False
@@ -659,7 +643,7 @@ Partial Public Class main
 
         ' 8.16077 is 0.66077 + 7.5, so this solves the line above back for the temperature.
         DewPoint = ((tempD - 0.66077) * 237.3) / (8.16077 - tempD)
-        If My.Settings.Temp_UnitCF = "F" Then DewPoint = CDec((DewPoint * 9) / 5) + 32
+        If My.Settings.Temp_UnitCF = "F" Then DewPoint = (DewPoint * 9) / 5 + 32
 
 
     End Function
