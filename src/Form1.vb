@@ -19,9 +19,6 @@ Partial Public Class Form1
 
 	Private Sub notify_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles notify.KeyUp
 		Dim KeyCode As Short = eventArgs.KeyCode
-		' KeyData keeps its modifier flags above bit 16, so this gives Shift 1, Control 2, Alt 4,
-		' or their sum.
-		Dim Shift As Short = eventArgs.KeyData \ &H10000
 		
 		CH341SerNotifyFunc(KeyCode)
 		
@@ -87,11 +84,7 @@ Partial Public Class Form1
 
 
 	Private Sub stopmonitor_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles stopmonitor.Click
-		Dim s As String
-	
-		s = VB.vbNullString
-		
-		If CH341PtSetDevNotify(s, 0) = True Then
+		If CH341PtSetDevNotify(VB.vbNullString, 0) = True Then
 			showinfo.Items.Add("停止监视CH341串口插拔")
 			ch341sername = ""
 		Else

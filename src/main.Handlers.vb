@@ -250,8 +250,6 @@ Partial Public Class main
 
   Private Sub T_Table_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
     Dim dt As DateTime = DateTime.Now 'd 设置计时标签
-    Dim inttimer As Long
-    inttimer = 1000
     ListNo = ListNo + 1
     DataGridView1.Rows.Add(ListNo, dt, LabTEMP.Text)
     SaveData()

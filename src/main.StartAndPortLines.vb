@@ -257,9 +257,7 @@ Partial Public Class main
     Public Function ReadTEMP() As Double
         Dim TEMP_DATA_LOW As String
         Dim TEMP_DATA_HIGH As String
-        Dim TEMP_DATA As String
         Dim TEMP_data_low2 As String
-        Dim TEMP_data_all As String
         Dim xian_temp As String
         Dim mu_temp As Double
         Dim mu_data1 As Double
