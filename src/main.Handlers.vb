@@ -296,7 +296,7 @@ Partial Public Class main
   Private Sub Lab_int_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
   End Sub
-  Private Sub ZhongEenlish(ByVal zhongEng As String)
+  Private Sub ZhongEnglish(ByVal zhongEng As String)
     If zhongEng = "Z" Then
       RB1.Text = "摄氏度"
     End If

@@ -57,7 +57,7 @@ Partial Public Class main
 
         PUBcloseFlag = False
         CHic = "R"
-        ZhongEenlish("E")
+        ZhongEnglish("E")
         Timer_sensor_Flag = 0
 
         ' Only "F" and "C" select a unit. Any other setting leaves both buttons unchecked.
